@@ -24,23 +24,29 @@ Public Class Excel
             list.Add(wb.Name)
             ' Each sheet reference is released inside the loop so that the Excel process can exit
             ' after Quit.
-            Marshal.ReleaseComObject(wb)
+            ReleaseComObject(wb)
         Next
 
-        Marshal.ReleaseComObject(wss)
-        Marshal.ReleaseComObject(wbs)
+        ReleaseComObject(wss)
+        ReleaseComObject(wbs)
 
         app.Quit()
-        Marshal.ReleaseComObject(app)
+        ReleaseComObject(app)
 
         Return list
     End Function
+
+    ' Marshal.ReleaseComObject throws for an object that is not a COM object, as the managed Excel
+    ' stand-in's objects are under Mono; those have nothing to release.
+    Private Shared Sub ReleaseComObject(ByVal o As Object)
+        If Marshal.IsComObject(o) Then Marshal.ReleaseComObject(o)
+    End Sub
 
     Public Shared Function ImportDataFromExcel(ByVal filename As String, ByVal sheet As String, ByVal hasHeaderRow As Boolean) As DataTable
         Dim app As New ExcelInterop.Application
         Dim wbs As ExcelInterop.Workbooks = app.Workbooks
         wbs.Open(filename, [ReadOnly]:=True)
-        Marshal.ReleaseComObject(wbs)
+        ReleaseComObject(wbs)
 
         Dim wb As ExcelInterop.Worksheet = Nothing
         Dim wss As ExcelInterop.Sheets = app.Worksheets
@@ -50,10 +56,10 @@ Public Class Excel
             If wb.Name = sheet Then
                 Exit For
             Else
-                Marshal.ReleaseComObject(wb)
+                ReleaseComObject(wb)
             End If
         Next
-        Marshal.ReleaseComObject(wss)
+        ReleaseComObject(wss)
 
         Dim dt As New DataTable()
 
@@ -84,15 +90,15 @@ Public Class Excel
             dt.Rows.Add(dr)
         Next
 
-        Marshal.ReleaseComObject(range)
-        Marshal.ReleaseComObject(wb)
+        ReleaseComObject(range)
+        ReleaseComObject(wb)
 
         Dim wbk As ExcelInterop.Workbook = app.ActiveWorkbook
         ' False closes the workbook without saving.
         wbk.Close(False)
-        Marshal.ReleaseComObject(wbk)
+        ReleaseComObject(wbk)
         app.Quit()
-        Marshal.ReleaseComObject(app)
+        ReleaseComObject(app)
 
         Return dt
     End Function
