@@ -67,7 +67,7 @@ Partial Public Class CashFootprintPOS
         tsMain.Enabled = Options.UserPermissionGranted("POS")
 
         ' virtual terminal
-        If OPTIONS.UserPermissionGranted("POS") AndAlso File.Exists(OPTIONS.MerchantVTAppFile) AndAlso CardProcessor.GetProcessorType(OPTIONS.MerchantProcessorType) = CardProcessor.ProcessorTypeEnum.NMI Then
+        If OPTIONS.UserPermissionGranted("POS") AndAlso File.Exists(OPTIONS.MerchantVTAppFile) AndAlso CardProcessor.GetProcessorType(OPTIONS.MerchantProcessorType) = CardProcessor.ProcessorTypeEnum.Alpha_Card_Services Then
             ToolStripSeparatorVirtualTerminal.Visible = True
             VirtualTerminalToolStripMenuItem.Visible = True
         Else
@@ -87,7 +87,7 @@ Partial Public Class CashFootprintPOS
         Dim FirstButtonFound As Boolean
         Dim SecondButtonFound As Boolean
         Dim idx As Integer = 0
-        For Each pmt In Transaction.Objects.TransactionPayment.PaymentTypes
+        For Each pmt As Transaction.Objects.TransactionPayment.PaymentTypeEnum In Transaction.Objects.TransactionPayment.PaymentTypes
             ' AllPayment has no tender button of its own, so it is skipped before the name lookup.
             If pmt = Transaction.Objects.TransactionPayment.PaymentTypeEnum.AllPayment Then Continue For
             ' The button is found by the name "btnTender" plus the payment enum name. Renaming
@@ -249,18 +249,18 @@ Partial Public Class CashFootprintPOS
                     ' The end time is taken once, so all three reports share it.
                     Dim EndDate As Date = Now
 
-                    If OPTIONS.ReportPrintSalesReport <> Options.PrintOptions.None Then
+                    If OPTIONS.ReportPrintSalesReport <> Options.PrintOptions.NoPrint Then
                         ' Passing both dates sends the report straight to the printer with no date
-                        ' prompt. A setting of OpenCashDrawer prints the summary, and any other
+                        ' prompt. A setting of Summary prints the summary, and any other
                         ' value except None prints the detail.
-                        SalesReportByTran(OPTIONS.ReportPrintSalesReport = Options.PrintOptions.OpenCashDrawer, dt.Rows(0)("DateOpened").ToString, EndDate.ToString)
+                        SalesReportByTran(OPTIONS.ReportPrintSalesReport = Options.PrintOptions.Summary, dt.Rows(0)("DateOpened").ToString, EndDate.ToString)
                     End If
 
-                    If OPTIONS.ReportPrintVoidReport <> Options.PrintOptions.None Then
-                        VoidReportByTran(OPTIONS.ReportPrintVoidReport = Options.PrintOptions.OpenCashDrawer, dt.Rows(0)("DateOpened").ToString, EndDate.ToString)
+                    If OPTIONS.ReportPrintVoidReport <> Options.PrintOptions.NoPrint Then
+                        VoidReportByTran(OPTIONS.ReportPrintVoidReport = Options.PrintOptions.Summary, dt.Rows(0)("DateOpened").ToString, EndDate.ToString)
                     End If
 
-                    If OPTIONS.ReportPrintZoutReport <> Options.PrintOptions.None Then
+                    If OPTIONS.ReportPrintZoutReport <> Options.PrintOptions.NoPrint Then
                         ZOutReport(dt.Rows(0)("DateOpened").ToString, EndDate.ToString)
                     End If
 
@@ -356,7 +356,7 @@ Partial Public Class CashFootprintPOS
 
     'Customer Reports
     Public Sub CustomerReport(Optional ByVal sortByColumnName As String = Nothing, Optional rowFilter As String = Nothing)
-        Dim rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Customers, Nothing, sortByColumnName, rowFilter)
+        Dim rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.CustomerDetail, Nothing, sortByColumnName, rowFilter)
 
         rptLogic.ShowReport(False, True, Options.ReportPrinterDeviceName)
         rptLogic.Dispose()
@@ -369,9 +369,9 @@ Partial Public Class CashFootprintPOS
         ' returns no customer shows nothing.
         Try
             If summary Then
-                rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Sales_Summary, If(group, "Department,Category", Nothing), Nothing, Nothing)
+                rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportSummary, If(group, "Department,Category", Nothing), Nothing, Nothing)
             Else
-                rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Sales_Detail, If(group, "Department,Category", Nothing), "TransactionNumber,SKU", Nothing)
+                rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportDetail, If(group, "Department,Category", Nothing), "TransactionNumber,SKU", Nothing)
             End If
             'Display customer search screen.
             Dim cust As Customer.Objects.Customer
@@ -396,7 +396,7 @@ Partial Public Class CashFootprintPOS
 
     'Start of User Reports
     Public Sub UserDetailReport(Optional ByVal sortByColumnName As String = Nothing, Optional ByVal rowFilter As String = Nothing)
-        Dim rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Users, Nothing, sortByColumnName, rowFilter)
+        Dim rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.UserDetail, Nothing, sortByColumnName, rowFilter)
 
         rptLogic.ShowReport(False, False, Options.ReportPrinterDeviceName)
         rptLogic.Dispose()
@@ -408,10 +408,10 @@ Partial Public Class CashFootprintPOS
         Dim rptLogic As ReportLogic
 
         If summary Then
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Inventory_NoDetail, If(group, "Department,Category", Nothing), "SKU", Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.InventoryReportSummary, If(group, "Department,Category", Nothing), "SKU", Nothing)
         Else
             ' The zero-on-hand filter applies only to the detail report.
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Inventory, If(group, "Department,Category", Nothing), "SKU", If(zeroOnHandOnly, "OnHand<=0", Nothing))
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.InventoryReportDetail, If(group, "Department,Category", Nothing), "SKU", If(zeroOnHandOnly, "OnHand<=0", Nothing))
         End If
         If title IsNot Nothing Then
             rptLogic.Report.Title = title
@@ -424,7 +424,7 @@ Partial Public Class CashFootprintPOS
     Public Sub Inventory_ReorderReport(ByVal group As Boolean)
         Dim rptLogic As ReportLogic
 
-        rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Inventory_Reorder, If(group, "Department,Category", Nothing), "SKU", Nothing)
+        rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.InventoryReorderReport, If(group, "Department,Category", Nothing), "SKU", Nothing)
         rptLogic.ShowReport(True, True, Options.ReportPrinterDeviceName)
         rptLogic.Dispose()
 
@@ -432,9 +432,9 @@ Partial Public Class CashFootprintPOS
 
     Public Sub Inventory_ReceivedReport(ByVal group As Boolean)
         Dim rptLogic As ReportLogic
-        rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Inventory_ReceivingReport, Nothing, "SKU", Nothing)
+        rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.InventoryReceivedReport, Nothing, "SKU", Nothing)
         'Get ther ReceiveId.
-        Dim frm As New Inventory.ReceivingOpen(Inventory.ReceivingOpen.SelectionTypeEnum.Display)
+        Dim frm As New Inventory.ReceivingOpen(Inventory.ReceivingOpen.SelectionTypeEnum.Print)
         If frm.ShowDialog = DialogResult.OK Then
             ' ReceivedId is set only when the report is an InventoryReport. Otherwise the chosen
             ' receiving is not passed on.
@@ -453,9 +453,9 @@ Partial Public Class CashFootprintPOS
         Dim rptLogic As ReportLogic
 
         If summary Then
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Sales_Summary, If(group, "Department,Category", Nothing), Nothing, Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportSummary, If(group, "Department,Category", Nothing), Nothing, Nothing)
         Else
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Sales_Detail, If(group, "Department,Category", Nothing), "TransactionNumber,SKU", Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportDetail, If(group, "Department,Category", Nothing), "TransactionNumber,SKU", Nothing)
         End If
 
         ' The report is shown only when GetDateRange returns True.
@@ -470,9 +470,9 @@ Partial Public Class CashFootprintPOS
         Dim rptLogic As ReportLogic
 
         If summary Then
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Payments_Summary, Nothing, Nothing, Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportByTranSummary, Nothing, Nothing, Nothing)
         Else
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Payments_Detail, Nothing, "SKU", Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.SalesReportByTranDetail, Nothing, "SKU", Nothing)
         End If
 
         ' Both dates are needed for the print path. If either is missing, the user is asked for a
@@ -491,7 +491,7 @@ Partial Public Class CashFootprintPOS
     End Sub
 
     Public Sub SalesTaxReport()
-        Dim rptLogic As New ReportLogic(ReportLogic.ReportTypeEnum.Sales_Tax, Nothing, Nothing, Nothing)
+        Dim rptLogic As New ReportLogic(ReportLogic.ReportTypeEnum.SalesTaxReport, Nothing, Nothing, Nothing)
 
         If Methods.GetDateRange(rptLogic.BeginDate, rptLogic.EndDate) Then
             rptLogic.ShowReport(False, False, Options.ReportPrinterDeviceName)
@@ -505,7 +505,7 @@ Partial Public Class CashFootprintPOS
         Try
             ' This always uses the StoreCredit report type. Only the title and sort vary with the
             ' caller.
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.StoreCredit, Nothing, sortExpression, Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.PaymentReport, Nothing, sortExpression, Nothing)
             rptLogic.Report.Title = title
             If Methods.GetDateRange(rptLogic.BeginDate, rptLogic.EndDate) Then
                 rptLogic.ShowReport(True, True, Options.ReportPrinterDeviceName)
@@ -521,9 +521,9 @@ Partial Public Class CashFootprintPOS
         Dim rptLogic As ReportLogic
 
         If summary Then
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Voids_Summary, Nothing, Nothing, Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.VoidReportByTranSummary, Nothing, Nothing, Nothing)
         Else
-            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.Voids, Nothing, "SKU", Nothing)
+            rptLogic = New ReportLogic(ReportLogic.ReportTypeEnum.VoidReportByTranDetail, Nothing, "SKU", Nothing)
         End If
 
         ' The voids-only flag is set only when the report object is a SalesReport.

@@ -605,7 +605,7 @@ Partial Public Class CashFootprintPOS
 
                 'Verify permissions
                 If AllowSellBelowCost(NewSalesPrice, _TranLogic.Items(ItemKey)) Then
-                    _TranLogic.UpdateItem(ItemKey, NewSalesPrice, Transaction.Data.TransactionLogic.ColumnTypeEnum.SalesPrice, True)
+                    _TranLogic.UpdateItem(ItemKey, NewSalesPrice, Transaction.Data.TransactionLogic.ColumnTypeEnum.ActualSalesPrice, True)
                 End If
             Next
         End If
@@ -644,7 +644,7 @@ Partial Public Class CashFootprintPOS
                 ' needs AllowSellBelowCost.
                 If nPad.Amount > 0D Then
                     If AllowSellBelowCost(nPad.Amount, _TranLogic.Items(ItemKey)) Then
-                        _TranLogic.UpdateItem(ItemKey, nPad.Amount, Transaction.Data.TransactionLogic.ColumnTypeEnum.SalesPrice, True)
+                        _TranLogic.UpdateItem(ItemKey, nPad.Amount, Transaction.Data.TransactionLogic.ColumnTypeEnum.ActualSalesPrice, True)
                     End If
                 Else
                     MessageBoxEx.Show("New Price must be a number greater than zero.", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, Nothing, Nothing, Nothing, Nothing)

@@ -86,10 +86,10 @@ Partial Public Class CashFootprintPOS
                                 ' See if it is EBT eligable
                                 If p.IsEBTQualified = True AndAlso _TranLogic.Payments.ContainsKey("EBT") = True Then
                                     ' Set tax to false
-                                    _TranLogic.UpdateItem(p, False, TransactionLogic.ColumnTypeEnum.TaxExempt, True)
+                                    _TranLogic.UpdateItem(p, False, TransactionLogic.ColumnTypeEnum.IsTaxable, True)
                                 Else
                                     ' Set tax back
-                                    _TranLogic.UpdateItem(p, True, TransactionLogic.ColumnTypeEnum.TaxExempt, True)
+                                    _TranLogic.UpdateItem(p, True, TransactionLogic.ColumnTypeEnum.IsTaxable, True)
                                 End If
                             End If
                         End If
@@ -255,16 +255,16 @@ Partial Public Class CashFootprintPOS
                 _TranLogic.Payments("CREDIT").CardLogo = ps.CardLogo
                 _TranLogic.Payments("CREDIT").Swiped = ps.Swiped
                 Return (True)
-            ' These results show the processor's own message. Cancelled returns False silently, so
+            ' These results show the processor's own message. UserAbort returns False silently, so
             ' the user is not shown an error after choosing to cancel.
-            Case CardProcessor.ProcessResultEnum.InsufficientFunds, _
-                CardProcessor.ProcessResultEnum.QuantityError, _
-                CardProcessor.ProcessResultEnum.MissingData, _
+            Case CardProcessor.ProcessResultEnum.[Error], _
+                CardProcessor.ProcessResultEnum.SystemError, _
+                CardProcessor.ProcessResultEnum.SetupError, _
                 CardProcessor.ProcessResultEnum.Declined, _
-                CardProcessor.ProcessResultEnum.ErrorUnknown
+                CardProcessor.ProcessResultEnum.UnknownError
                 MessageBoxEx.Show(ps.ErrorMessage, "Processing Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return (False)
-            Case CardProcessor.ProcessResultEnum.Cancelled
+            Case CardProcessor.ProcessResultEnum.UserAbort
                 Return (False)
             Case Else
                 MessageBoxEx.Show("Unknown Result", "Processing Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -357,11 +357,11 @@ Partial Public Class CashFootprintPOS
                 Select Case CardProcessor.GetProcessorType(Global.POS.GlobalObjects.Options.MerchantProcessorType)
                     Case CardProcessor.ProcessorTypeEnum.None
                         cardSuccess = ProcessPayment_Manual()
-                    Case CardProcessor.ProcessorTypeEnum.ElementPaymentServices
+                    Case CardProcessor.ProcessorTypeEnum.Element_Payment_Services
                         cardSuccess = ProcessPayment_ElementPaymentServices()
-                    Case CardProcessor.ProcessorTypeEnum.AlphaCard
+                    Case CardProcessor.ProcessorTypeEnum.Alpha_Card_Services
                         cardSuccess = ProcessPayment_AlphaCardServices()
-                    Case CardProcessor.ProcessorTypeEnum.AssurePayLink
+                    Case CardProcessor.ProcessorTypeEnum.Assure_Secure_Processing
                         cardSuccess = ProcessPayment_AssurePayLink()
                     Case Else
                         cardSuccess = ProcessPayment_Integrated()
@@ -466,7 +466,7 @@ Partial Public Class CashFootprintPOS
         End If
         ' The same exact-name rule applies to PrinterDrawerPulse against DrawerPulseEnum.
         p.DrawerPulse = CType([Enum].Parse(GetType(ReceiptPrinter.DrawerPulseEnum), Global.POS.GlobalObjects.Options.PrinterDrawerPulse), CalteTia.Business.Hardware.ReceiptPrinter.DrawerPulseEnum)
-        p.ReceiptImage = _TranLogic.ReceiptImage(iswork:=IsWorkOrder)
+        p.ReceiptImage = _TranLogic.ReceiptImage(IsWorkOrder:=IsWorkOrder)
         p.TransactionId = _TranLogic.TransactionId
         ' Work orders print with totals hidden. This is the only case where HideTotals is True.
         p.HideTotals = IsWorkOrder

@@ -54,7 +54,7 @@ Public Class CustomerSearch
             .Add(CreateDataGridTextBoxColumn("Phone 2", "Phone2"))
             If Options.AcceptStore_Credit = True Then
                 ' For example, 2 decimal places gives format N2, shown as 1,234.50.
-                .Add(CreateDataGridTextBoxColumn("SC Bal.", "StoreCreditBalance", , , String.Format("N{0}", Options.DecimalPlaces)))
+                .Add(CreateDataGridTextBoxColumn("SC Bal.", "StoreCreditBalance", , , , , String.Format("N{0}", Options.DecimalPlaces)))
             End If
             .Add(CreateDataGridTextBoxColumn("Email", "Email"))
             .Add(CreateDataGridTextBoxColumn("Address 1", "Address1"))
@@ -63,7 +63,7 @@ Public Class CustomerSearch
             .Add(CreateDataGridTextBoxColumn("State", "State"))
             .Add(CreateDataGridTextBoxColumn("PostalCode", "PostalCode"))
             ' This blank column fills the leftover width so the data columns keep their sizes.
-            .Add(CreateDataGridTextBoxColumn("", "", , DataGridViewAutoSizeColumnMode.Fill))
+            .Add(CreateDataGridTextBoxColumn("", "", , , , DataGridViewAutoSizeColumnMode.Fill))
         End With
         FormatDataGridView(Me.dgResults.DataGridViewEx)
 

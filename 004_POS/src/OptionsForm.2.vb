@@ -140,7 +140,7 @@ Partial Public Class OptionsForm
     Private Sub cboProcessorType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboProcessorType.SelectedIndexChanged
         'determine the naming on the Url labels, and if app settings (username, username tokens, etc.. apply)
         Select Case CardProcessor.GetProcessorType(cboProcessorType.SelectedItem.ToString)
-            Case CardProcessor.ProcessorTypeEnum.USAePay
+            Case CardProcessor.ProcessorTypeEnum.Alpha_Card_Services
                 lblUsername.Text = "Username:"
                 lblPassCode.Text = "Password:"
                 txtMerchantPassword.PasswordChar = "*"c
@@ -150,7 +150,7 @@ Partial Public Class OptionsForm
                 txtMerchantQueryUrl.Visible = False
                 grpMerchantSecruityKeys.Visible = True
 
-            Case CardProcessor.ProcessorTypeEnum.VirtualMerchant
+            Case CardProcessor.ProcessorTypeEnum.BluePay
                 lblUsername.Text = "Merchant Id:"
                 lblPassCode.Text = "Secret Key:"
                 txtMerchantPassword.PasswordChar = "*"c
@@ -160,7 +160,7 @@ Partial Public Class OptionsForm
                 txtMerchantQueryUrl.Visible = True
                 grpMerchantSecruityKeys.Visible = False
 
-            Case CardProcessor.ProcessorTypeEnum.GCS
+            Case CardProcessor.ProcessorTypeEnum.Element_Payment_Services
                 lblUsername.Text = "Account Id:"
                 lblPassCode.Text = "Acceptor Id:"
                 ' Clearing PasswordChar shows the acceptor id as plain text instead of masking it.
@@ -182,7 +182,7 @@ Partial Public Class OptionsForm
                 grpMerchantURL.Visible = False
                 grpMerchantLogin.Visible = False
                 grpMerchanAppIntegration.Visible = False
-            Case CardProcessor.ProcessorTypeEnum.VeriFone_Vx510_AppInt
+            Case CardProcessor.ProcessorTypeEnum.Assure_Secure_Processing
                 grpMerchantURL.Visible = False
                 grpMerchantLogin.Visible = False
                 grpMerchanAppIntegration.Visible = True

@@ -94,7 +94,7 @@ Partial Public Class OptionsForm
             Options.ScannerRWBPriceStart = Integer.Parse(cboScannerRWBPriceStart.SelectedItem.ToString)
             Options.ScannerRWBPriceLength = Integer.Parse(cboScannerRWBPriceLength.SelectedItem.ToString)
             Options.ReportPrinterDeviceName = cboReportPrinter.SelectedItem.ToString
-            Options.ReportPrintTo = If(rbtnReportPrintToReceipt.Checked, GlobalObjects.Options.PrintTo.Receipt, GlobalObjects.Options.PrintTo.Report)
+            Options.ReportPrintTo = If(rbtnReportPrintToReceipt.Checked, GlobalObjects.Options.PrintTo.Receipt_Printer, GlobalObjects.Options.PrintTo.Report_Printer)
             Options.ReportPrintSalesReport = If(rbtnReportSalesReportNoPrint.Checked, GlobalObjects.Options.PrintOptions.NoPrint, If(rbtnReportSalesReportSummary.Checked, GlobalObjects.Options.PrintOptions.Summary, GlobalObjects.Options.PrintOptions.Details))
             Options.ReportPrintVoidReport = If(rbtnReportVoidReportNoPrint.Checked, GlobalObjects.Options.PrintOptions.NoPrint, If(rbtnReportVoidReportSummary.Checked, GlobalObjects.Options.PrintOptions.Summary, GlobalObjects.Options.PrintOptions.Details))
             Options.ReportPrintXoutReport = If(rbtnReportXoutPrint.Checked, GlobalObjects.Options.PrintOptions.Print, GlobalObjects.Options.PrintOptions.NoPrint)
@@ -265,7 +265,7 @@ Partial Public Class OptionsForm
         cboReportPrinter.SelectedIndex = cboReportPrinter.FindStringExact(GlobalObjects.Options.ReportPrinterDeviceName)
         If cboReportPrinter.SelectedIndex = -1 Then cboReportPrinter.SelectedIndex = cboReportPrinter.FindStringExact("None")
         ' Any value other than Receipt is shown as Report.
-        If GlobalObjects.Options.ReportPrintTo = GlobalObjects.Options.PrintTo.Receipt Then rbtnReportPrintToReceipt.Checked = True Else rbtnReportPrintToReport.Checked = True
+        If GlobalObjects.Options.ReportPrintTo = GlobalObjects.Options.PrintTo.Receipt_Printer Then rbtnReportPrintToReceipt.Checked = True Else rbtnReportPrintToReport.Checked = True
         ' A value matching none of the cases leaves every button in the group unchecked.
         Select Case GlobalObjects.Options.ReportPrintSalesReport
             Case GlobalObjects.Options.PrintOptions.NoPrint

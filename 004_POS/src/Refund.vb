@@ -931,16 +931,12 @@ Public Class Refund
                                                                                _tranLogic.Payments.Item("CREDIT").PaymentTransactionId, False, _
                                                                                Options.TerminalDescr, Options.UserName)
                 Select Case result
-                    Case CardProcessor.ProcessResultEnum.Approved
+                    Case CardProcessor.ProcessResultEnum.Success
                         _tranLogic.Payments.Item("CREDIT").PaymentAuthCode = cp.PaymentAuthCode
                         _tranLogic.Payments.Item("CREDIT").PaymentTransactionId = cp.PaymentTransactionId
                         _tranLogic.Payments.Item("CREDIT").CardLogo = cp.CardLogo
 
-                    Case CardProcessor.ProcessResultEnum.ProcessorError, _
-                                    CardProcessor.ProcessResultEnum.CouldNotConnectToProcessor, _
-                                    CardProcessor.ProcessResultEnum.Declined, _
-                                    CardProcessor.ProcessResultEnum.DuplicateTransaction, _
-                                    CardProcessor.ProcessResultEnum.InvalidCardNumber
+                    Case Else
                         'Notify the user that processing failed
                         MessageBoxEx.Show(cp.ErrorMessage, "Processing Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return False

@@ -48,18 +48,18 @@ Public Class SessionHistory
             endDate = CType(dgSessions.DataGridViewEx.SelectedRows(0).DataBoundItem, DataRowView).Row.Item("DateClosed").ToString
 
             ' ######## PRINT SALES REPORT
-            If GlobalObjects.Options.ReportPrintSalesReport <> GlobalObjects.Options.PrintOptions.Off Then
-                CashFootprintPOS.SalesReportByTran(GlobalObjects.Options.ReportPrintSalesReport = GlobalObjects.Options.PrintOptions.Detailed, startDate, endDate)
+            If GlobalObjects.Options.ReportPrintSalesReport <> GlobalObjects.Options.PrintOptions.NoPrint Then
+                CashFootprintPOS.SalesReportByTran(GlobalObjects.Options.ReportPrintSalesReport = GlobalObjects.Options.PrintOptions.Summary, startDate, endDate)
             End If
 
             ' ######## PRINT VOID REPORT
-            If GlobalObjects.Options.ReportPrintVoidReport <> GlobalObjects.Options.PrintOptions.Off Then
-                CashFootprintPOS.VoidReportByTran(GlobalObjects.Options.ReportPrintVoidReport = GlobalObjects.Options.PrintOptions.Detailed, startDate, endDate)
+            If GlobalObjects.Options.ReportPrintVoidReport <> GlobalObjects.Options.PrintOptions.NoPrint Then
+                CashFootprintPOS.VoidReportByTran(GlobalObjects.Options.ReportPrintVoidReport = GlobalObjects.Options.PrintOptions.Summary, startDate, endDate)
                 'changed void report to using the date range
             End If
 
             ' ######## PRINT Z-REPORT
-            If GlobalObjects.Options.ReportPrintZoutReport <> GlobalObjects.Options.PrintOptions.Off Then
+            If GlobalObjects.Options.ReportPrintZoutReport <> GlobalObjects.Options.PrintOptions.NoPrint Then
                 CashFootprintPOS.ZOutReport(startDate, endDate)
             End If
 

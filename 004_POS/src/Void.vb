@@ -184,17 +184,17 @@ Public Class Void
             processor.MerchantTerminalAppPath = GlobalObjects.Options.MerchantVTDllFile
             ' The amount is sent in its FormatPrice form, and the original PaymentTransactionId
             ' identifies the sale being voided.
-            Select Case processor.ProcessCard(GlobalObjects.Options.MerchantProcessorType, caltetia_processing.ICommon.TransactionTypeEnum.VOIDTRANSACTION, CDec(GlobalObjects.Options.FormatPrice(voidTranLogic.Payments("CREDIT").Amount)), voidTranLogic.TransactionNumber.ToString, Nothing, Nothing, Nothing, voidTranLogic.Payments("CREDIT").PaymentTransactionId, Nothing, GlobalObjects.Options.TerminalDescr, GlobalObjects.Options.UserName)
-                Case CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_SUCCESS
+            Select Case processor.ProcessCard(GlobalObjects.Options.MerchantProcessorType, caltetia_processing.ICommon.TransactionTypeEnum.Void, CDec(GlobalObjects.Options.FormatPrice(voidTranLogic.Payments("CREDIT").Amount)), voidTranLogic.TransactionNumber.ToString, Nothing, Nothing, Nothing, voidTranLogic.Payments("CREDIT").PaymentTransactionId, Nothing, GlobalObjects.Options.TerminalDescr, GlobalObjects.Options.UserName)
+                Case CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.Success
                     voidTranLogic.Payments("CREDIT").PaymentAuthCode = processor.PaymentAuthCode
                     voidTranLogic.Payments("CREDIT").PaymentTransactionId = processor.PaymentTransactionId
                     voidTranLogic.Payments("CREDIT").CardLogo = processor.CardLogo
                     Return processor.PaymentTransactionId
-                Case CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_DECLINED, _
-                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_COMMERROROCCURRED, _
-                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_AVSFAILURE, _
-                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_CVVFAILURE, _
-                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.PROCESS_RESULT_ERROROCCURRED
+                Case CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.Declined, _
+                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.[Error], _
+                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.SystemError, _
+                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.UnknownError, _
+                     CalteTia.Business.CardProcessing.CardProcessor.ProcessResultEnum.SetupError
                     MessageBoxEx.Show(processor.ErrorMessage, "Processing Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return -1
                 Case Else

@@ -1,4 +1,3 @@
-Imports CalteTia.Business.CardProcessing.Objects.ICommon
 Imports CalteTia.Business.CardProcessing.Objects
 
 Public Class CardProcessor
@@ -251,6 +250,7 @@ Public Class CardProcessor
         BluePay.BPMerchant = _merchantUsername
         BluePay.BPKey = _merchantPassword
         BluePay.BPURL = _merchantPostUrl
+        BluePay.TransactionType = TransactionType
         BluePay.BPMode = "TEST"
         ' The duplicate override is sent as "1" when forced and "0" otherwise.
         BluePay.BPDUPLICATE_OVERRIDE = If(ForceDuplicate, "1", "0")
@@ -312,7 +312,7 @@ Public Class CardProcessor
             Case ICommon.TransactionTypeEnum.Sale
                 _errorMsg = String.Format("System error: Please use the hosted payment integration. (CalteTia.Business.CardProcessing.Forms.Browser)", TransactionType.ToString())
                 Return ProcessResultEnum.SystemError
-            Case ICommon.TransactionTypeEnum.Credit, ICommon.TransactionTypeEnum.Authorization, ICommon.TransactionTypeEnum.Validate, ICommon.TransactionTypeEnum.Capture, ICommon.TransactionTypeEnum.Update, ICommon.TransactionTypeEnum.CancelRecurringBill
+            Case ICommon.TransactionTypeEnum.Credit, ICommon.TransactionTypeEnum.Authorization, ICommon.TransactionTypeEnum.Validate, ICommon.TransactionTypeEnum.Capture, ICommon.TransactionTypeEnum.Update, ICommon.TransactionTypeEnum.CancelRecurringBill, ICommon.TransactionTypeEnum.Reversal
                 _errorMsg = String.Format("System error: Transaction type {0} not integrated for this processor.", TransactionType.ToString())
                 Return ProcessResultEnum.SystemError
             Case ICommon.TransactionTypeEnum.Refund
@@ -377,7 +377,7 @@ Public Class CardProcessor
                 ' A sale passes 0 as the original transaction id and False, while refund and void
                 ' pass the original id and True.
                 processResult = PayLink.Process(PayLinkIntegration.TransactionTypeEnum.SALE, Amount, TransactionNumber, TerminalDescr, UserName, PayLinkIntegration.CardTypeEnum.Credit, 0, False)
-            Case ICommon.TransactionTypeEnum.Credit, ICommon.TransactionTypeEnum.Authorization, ICommon.TransactionTypeEnum.Validate, ICommon.TransactionTypeEnum.Capture, ICommon.TransactionTypeEnum.Update, ICommon.TransactionTypeEnum.CancelRecurringBill
+            Case ICommon.TransactionTypeEnum.Credit, ICommon.TransactionTypeEnum.Authorization, ICommon.TransactionTypeEnum.Validate, ICommon.TransactionTypeEnum.Capture, ICommon.TransactionTypeEnum.Update, ICommon.TransactionTypeEnum.CancelRecurringBill, ICommon.TransactionTypeEnum.Reversal
                 _errorMsg = String.Format("System error: Transaction type {0} not integrated for this processor.", TransactionType.ToString())
                 Return ProcessResultEnum.SystemError
             Case ICommon.TransactionTypeEnum.Refund

@@ -111,13 +111,13 @@ Public Class Browser
         _element.AccountToken = _merchantPostUrl
         _element.Amount = _amount
         _element.OrderId = _transactionNumber
-        _element.TerminalDescr = _terminalDescr
+        _element.TerminalName = _terminalDescr
         _element.UserName = _userName
         _element.DuplicateOverride = chkForceDuplicates.Checked
         _element.CardInputCode = If(chkManual.Checked, "5", "2") '1=ktc,2=credeototake, 3=credeo(enhanced), 4=mag swipe 5=manual entry
         _element.BillingZipCode = _billingZipCode
 
-        _element.PostType = ElementPaymentServices.PostTypeEnum.TotalHostedSetup
+        _element.PostType = ElementPaymentServices.PostTypeEnum.TransactionSetup
 
         Dim rslt = _element.Process
         If rslt = IProcessorIntegration.ProcessResultEnum.Success Then
@@ -191,12 +191,12 @@ Public Class Browser
                                 _element.Amount = values("ApprovedAmount")
                                 Dim loopCount As Integer = 1
                                 Dim rslt As IProcessorIntegration.ProcessResultEnum = IProcessorIntegration.ProcessResultEnum.Success
-                                _element.PostType = ElementPaymentServices.PostTypeEnum.TotalReversal
+                                _element.PostType = ElementPaymentServices.PostTypeEnum.CreditCardReversal
                                 rslt = _element.Process
-                                ' The hosted cancel is tried only when the reversal fails. The
+                                ' The void is tried only when the reversal fails. The
                                 ' message depends on whichever call ran last.
                                 If rslt <> IProcessorIntegration.ProcessResultEnum.Success Then
-                                    _element.PostType = ElementPaymentServices.PostTypeEnum.TotalHostedCancel
+                                    _element.PostType = ElementPaymentServices.PostTypeEnum.CreditCardVoid
                                     rslt = _element.Process
                                 End If
                                 Select Case rslt

@@ -126,18 +126,13 @@ Public Class CardInfo
                 Select Case cp.ProcessCard(_processorType, _transactionType, _amount, _transactionNumber, txtCardNumber.Text, txtExpirationDate.Text, txtCVV.Text, _originalPaymentTransactionId, chkApplyForce.Checked, Nothing, Nothing)
                     ' The result properties are set only here, so they are filled only after a
                     ' successful charge.
-                    Case CardProcessor.ProcessResultEnum.OK
+                    Case CardProcessor.ProcessResultEnum.Success
                         _paymentAuthCode = cp.PaymentAuthCode
                         _paymentTransactionId = cp.PaymentTransactionId
                         _lastFour = cp.LastFour
                         _cardLogo = cp.CardLogo
 
-                    Case CardProcessor.ProcessResultEnum.CardError,
-                        CardProcessor.ProcessResultEnum.ProcessError,
-                        CardProcessor.ProcessResultEnum.ConnectionError,
-                        CardProcessor.ProcessResultEnum.ConnectionTimeOut,
-                        CardProcessor.ProcessResultEnum.AmountZero
-
+                    Case Else
                         Global.MessageBoxEx.Show(cp.ErrorMessage, "Processing Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning, Nothing, Nothing, Nothing, Nothing)
                         IsError = True
                 End Select

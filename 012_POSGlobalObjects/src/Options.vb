@@ -392,6 +392,15 @@ Public Class Options
       _AcceptCredit = value
     End Set
   End Property
+  Private Shared _AcceptCash As Boolean = True
+  Public Shared Property AcceptCash() As Boolean
+    Get
+      Return _AcceptCash
+    End Get
+    Set(ByVal value As Boolean)
+      _AcceptCash = value
+    End Set
+  End Property
 
   Private Shared _AcceptCheck As Boolean = True
   Public Shared Property AcceptCheck() As Boolean

@@ -55,6 +55,9 @@ Public Class Inventory
         If QuickAdd Then
             Me.Text = "QuickAdd: " & Me.Text
             grpItems.Visible = False
+            ' Out of the table as well: Mono lays out hidden controls too, and the list's cell would
+            ' leave no room for the span below.
+            TableLayoutPanel1.Controls.Remove(grpItems)
             btnAdd.Visible = False
             btnEdit.Visible = False
             btnDelete.Visible = False
@@ -101,7 +104,7 @@ Public Class Inventory
         LoadSalesTaxGroups(cboSalesTax)
 
         'Load Item Types
-        LoadItemTypes(cboItemType)
+        ItemTypeGuiLogic.LoadItemTypes(cboItemType)
 
         chkIsEBTQualified.Visible = Options.AcceptEBT
 
@@ -850,8 +853,9 @@ Public Class Inventory
             chkAskForPrice.Checked = CBool(drItemInfo("AskForPrice").ToString)
             chkAskForQuantity.Checked = CBool(drItemInfo("AskForQuantity").ToString)
             chkAskSellBelowCost.Checked = CBool(drItemInfo("AskSellBelowCost").ToString)
-            cboSalesTax.SelectedValue = drItemInfo("SalesTaxId").ToString
-            cboItemType.SelectedValue = drItemInfo("ItemTypeId").ToString
+            ' Values of the lists' own types: Mono matches a selected value without converting it.
+            cboSalesTax.SelectedValue = CInt(drItemInfo("SalesTaxId"))
+            cboItemType.SelectedValue = CLng(drItemInfo("ItemTypeId"))
 
             'Load Attributes
             LoadAttributes(Integer.Parse(drItemInfo("ItemId").ToString()))
@@ -887,7 +891,7 @@ Public Class Inventory
         For Each dr As DataRow In dtItemPrices.Rows
             'Add applicable Item Prices based on selection
             lstItem = lvwPriceLevelList.Items.Add("ItemPriceId", dr("ItemPriceId").ToString, 0)
-            lstItem.Name = "ItemPriceId"
+            lstItem.SubItems(0).Name = "ItemPriceId"
             lstItem.SubItems.Add(dr("PriceLevelId").ToString()).Name = "PriceLevelId"
             lstItem.SubItems.Add(dr("PriceLevelDescr").ToString()).Name = "PriceLevel"
             lstItem.SubItems.Add(dr("Quantity").ToString()).Name = "Quantity"

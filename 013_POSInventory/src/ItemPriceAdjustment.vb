@@ -306,7 +306,8 @@ Public Class ItemPriceAdjustment
                                           & "This action cannot be undone.", "Confirm Update", MessageBoxButtons.YesNo, MessageBoxIcon.Question, Nothing, Nothing, Nothing, Nothing) = Windows.Forms.DialogResult.Yes Then
 
                 Dim _itemLogic As New ItemLogic()
-                If _itemLogic.GlobalPriceAdjustment(Amount, IsFromCost, IsPercent, IsMarkup, IsUp, IsAny, IsUpdateEverything, SelectedAttributes) Then
+                ' The checked attributes are read here: Mono closes the dialog before btnOK's Click runs.
+                If _itemLogic.GlobalPriceAdjustment(Amount, IsFromCost, IsPercent, IsMarkup, IsUp, IsAny, IsUpdateEverything, GetCheckedAttributes()) Then
                     MessageBoxEx.Show("Global price adjustment complete", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information, Nothing, Nothing, Nothing, Nothing)
                 Else
                     e.Cancel = True

@@ -64,6 +64,8 @@ Public Class ItemSearch
     End Sub
 
     Private Sub ItemSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Formatted before the columns go in: Mono sizes AllCells columns over the new-item row too.
+        GlobalObjects.GuiLogic.Methods.FormatDataGridView(Me.dgResults.DataGridViewEx, False, True)
         With Me.dgResults
             .DataGridViewEx.Columns.Clear()
             .DataGridViewEx.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Item #", "SKU", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
@@ -77,7 +79,6 @@ Public Class ItemSearch
                 .DataGridViewEx.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Cost", "AvgCost", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 0, DataGridViewAutoSizeColumnMode.AllCells, String.Format("N{0}", GlobalObjects.Options.DecimalPlaces), DataGridViewColumnSortMode.Automatic))
             End If
         End With
-        GlobalObjects.GuiLogic.Methods.FormatDataGridView(Me.dgResults.DataGridViewEx, False, True)
         AddHandler Me.dgResults.DataGridViewEx.CellDoubleClick, AddressOf Me.DataGridView_CellDoubleClick
 
         Me.LoadAttributes()
@@ -135,7 +136,7 @@ Public Class ItemSearch
             ' present and not null, because a DBNull becomes an empty string and the parse throws.
             If Not Me.dgResults.DataGridViewEx.DataSource Is Nothing AndAlso Me.dgResults.DataGridViewEx.SelectedRows.Count > 0 Then
                 Dim currRow As DataRow = CType(Me.dgResults.DataGridViewEx.SelectedRows(0).DataBoundItem, System.Data.DataRowView).Row
-                Dim item As New Inventory.Objects.InventoryItem
+                Dim item As New Objects.InventoryItem
                 item.ItemId = Integer.Parse(currRow("ItemId").ToString)
                 item.OwnerItemId = Integer.Parse(currRow("OwnerItemId").ToString)
                 item.BusinessId = Integer.Parse(currRow("BusinessId").ToString)

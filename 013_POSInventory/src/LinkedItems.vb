@@ -40,10 +40,10 @@ Public Class LinkedItems
         Me.Text = Me.Text.Replace("[Title]", My.Application.Info.Title)
 
         'Format the toolstip with specific options for this page
-        GuiLogic.Methods.FormatToolStrip(tsLinkedItems, Options.ShowToolbarImageAndText)
+        GlobalObjects.GuiLogic.Methods.FormatToolStrip(tsLinkedItems, Options.ShowToolbarImageAndText)
 
         'Format the datagrids
-        GuiLogic.Methods.FormatDataGridView(dgvItems)
+        GlobalObjects.GuiLogic.Methods.FormatDataGridView(dgvItems)
 
 
         'Refresh the item list
@@ -58,9 +58,9 @@ Public Class LinkedItems
 #Region "Functions"
     Public Sub RefreshItemList()
         dgvItems.Columns.Clear()
-        dgvItems.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Item Number", "SKU", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 100, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
-        dgvItems.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Quantity", "Quantity", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 80, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
-        dgvItems.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Description", "ItemDescr", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
+        dgvItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Item Number", "SKU", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 100, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
+        dgvItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Quantity", "Quantity", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 80, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
+        dgvItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Description", "ItemDescr", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
         dgvItems.DataSource = _itemLinkLogic.SelectLinkedItem(_itemId)
         ' Rebuilding the columns and data source drops any sort, so the last sort the user chose
         ' is reapplied; the first load sorts by Item Number ascending.
@@ -139,7 +139,7 @@ Public Class LinkedItems
 
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         'Show the search dialog
-        Dim SearchDialog As New ItemSearch(Nothing)
+        Dim SearchDialog As New ItemSearch()
         ' Hides this item from the search so it cannot be linked to itself.
         SearchDialog.ItemsToHide.Add(_itemId)
 

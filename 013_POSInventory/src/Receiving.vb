@@ -53,6 +53,11 @@ Public Class Receiving
 
         GlobalObjects.GuiLogic.Methods.FormatToolStrip(tsReceiving, GlobalObjects.Options.ShowToolbarImageAndText)
 
+        ' The grid is formatted before its columns go in: Mono sizes columns over the new-item row too.
+        Dim dgTemp As DataGridView = dgItems
+        GlobalObjects.GuiLogic.Methods.FormatDataGridView(dgTemp)
+        dgItems = dgTemp
+
         'Setup data grid columns (that never need to change or be saved)
         dgItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Item #", "SKU", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 100))
         dgItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Description", "ItemDescr"))
@@ -61,11 +66,6 @@ Public Class Receiving
         dgItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Qty", "Quantity", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 60, DataGridViewAutoSizeColumnMode.Fill, String.Format("N{0}", GlobalObjects.Options.QuantityDecimalPlaces)))
         dgItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Cost", "Cost", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 90, DataGridViewAutoSizeColumnMode.Fill, String.Format("N{0}", GlobalObjects.Options.DecimalPlaces)))
         dgItems.Columns.Add(GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Ext. Cost", "ExtCost", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 90, DataGridViewAutoSizeColumnMode.Fill, String.Format("N{0}", GlobalObjects.Options.DecimalPlaces)))
-
-        'Now the grid is setup
-        Dim dgTemp As DataGridView = dgItems
-        GlobalObjects.GuiLogic.Methods.FormatDataGridView(dgTemp)
-        dgItems = dgTemp
 
         'Set the initial receiving datatable
         dgItems.DataSource = _receivingLogic.ReceivingDataTable
@@ -297,7 +297,7 @@ Public Class Receiving
 
                 'ask if they want to print a receiving report
                 If MessageBoxEx.Show("The receiving was successfully processed.  Would you like to view the receiving report?", "Processing Complete", MessageBoxButtons.YesNo, MessageBoxIcon.Question, Nothing, Nothing, Nothing, Nothing) = Windows.Forms.DialogResult.Yes Then
-                    Dim inventoryReport As New Reporting.ReportLogic(Reporting.ReportLogic.ReportTypeEnum.InventoryReceiving, Nothing, "SKU", Nothing)  'hacked slightly so it does not sort by item category because the received date is the same.
+                    Dim inventoryReport As New Reporting.ReportLogic(Reporting.ReportLogic.ReportTypeEnum.InventoryReceivedReport, Nothing, "SKU", Nothing)  'hacked slightly so it does not sort by item category because the received date is the same.
                     ' ReceivedId is assigned only when the report object is an InventoryReport.
                     If TypeOf inventoryReport.Report Is Reporting.Objects.InventoryReport Then
                         CType(inventoryReport.Report, Reporting.Objects.InventoryReport).ReceivedId = receivedId
@@ -444,7 +444,7 @@ itemsearch:
                     'the same SKU
                     txtCost.Text = GlobalObjects.Options.FormatPrice(Decimal.Parse(r.Item("LastCost").ToString))
                     txtQty.Text = GlobalObjects.Options.FormatQuantity(0, 0)
-                    cboVendor.SelectedValue = r.Item("LastVendorId").ToString
+                    cboVendor.SelectedValue = CInt(r.Item("LastVendorId"))
                 End If
             Next
             itemTable.Dispose()

@@ -53,7 +53,7 @@ Public Class ReportLogic
             InitializeReport()
 
             ' If the layout file does not load, nothing is printed and no message is shown.
-            If LoadFile(Application.StartupPath & "\Reports\Invoice.rpt") Then
+            If LoadFile(AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & "\Reports\Invoice.rpt") Then
                 Dim reportData As New Data.ReportData(Nothing)
 
                 Dim transactionItemData As DataTable = reportData.GetTransactionItem_SEL_ByTransactionId(transactionId)
@@ -179,7 +179,7 @@ Public Class ReportLogic
                 Me.reportDoc.SetParameterValue("QuantityDecimalPlaces", GlobalObjects.Options.QuantityDecimalPlaces)
                 ' Outside registered mode the header shows the evaluation banner instead of the
                 ' business name.
-                Me.reportDoc.SetParameterValue("BusinessName", If(GlobalObjects.Options.Registered = GlobalObjects.Options.RegisteredTypeEnum.RegisteredMode, GlobalObjects.Options.BusinessName, "*** EVALUATION MODE ***"))
+                Me.reportDoc.SetParameterValue("BusinessName", If(GlobalObjects.Options.Registered = GlobalObjects.Options.RegisteredTypeEnum.Yes, GlobalObjects.Options.BusinessName, "*** EVALUATION MODE ***"))
                 Me.reportDoc.SetParameterValue("BusinessAddress", sbAddress1.ToString)
                 Me.reportDoc.SetParameterValue("Total", If(tDataRow Is Nothing, 0, tDataRow("Total").ToString))
                 ' Change is Total minus tendered. For example, a total of 18.50 paid with 20.00
@@ -259,7 +259,7 @@ Public Class ReportLogic
     End Sub
 
     ''' <summary>
-    ''' Paths are relative to Application.StartupPath. Calling this twice throws ArgumentException
+    ''' Paths are relative to the program folder (the application base, where the Reports folder is copied). Calling this twice throws ArgumentException
     ''' on the duplicate keys.
     ''' </summary>
     Private Sub LoadReportDetail()
@@ -313,7 +313,7 @@ Public Class ReportLogic
             Me.InitializeReport()
 
             ' A failed load or data bind returns False without any message.
-            If Me.LoadFile(Application.StartupPath & _activeReport.ReportFileName) Then
+            If Me.LoadFile(AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & _activeReport.ReportFileName) Then
                 If SetDateSource(reportDataTable) Then
                     SetHeaderFooterInfo(_activeReport.Title)
 

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports CalteTia.Business.DAL.GenericDbModel(Of SqlConnection)
+Imports CalteTia.Business.DAL.GenericDbModel(Of System.Data.SqlClient.SqlConnection)
 Imports POS.GlobalObjects
 Imports POS.Transaction.Objects
 
@@ -615,9 +615,9 @@ Public Class TransactionLogic
         '  therefore, we must reset it back to -1, otherwise it'll cause an infinite loop. :(
         Dim originalTransactionVoidId As Integer = TransactionVoidId
         Try
-            ' -1 is nonzero, so the stored void receipt takes the voided header at 992 and omits
-            ' the Swiped/Keyed mark at 1090. Finally puts the caller's value back whether or not
-            ' the insert succeeds.
+            ' -1 is nonzero, so the stored void receipt takes the voided header and omits the
+            ' Swiped/Keyed mark (both in ReceiptImage). Finally puts the caller's value back
+            ' whether or not the insert succeeds.
             TransactionVoidId = -1
             Dim cmd As IDbCommand = Create_Command("TransactionVoid_INS", CommandType.StoredProcedure)
             AddInputParameter(cmd, "TransactionId", SqlDbType.BigInt, TransactionId)
@@ -777,7 +777,8 @@ Public Class TransactionLogic
                 ' TryParse leaves 0 when the column is null or not numeric.
                 Integer.TryParse(dr("TransactionId").ToString, _transactionId)
                 Dim customerLogic As New Customer.Data.CustomerLogic
-                _customer = customerLogic.Customer(dr)
+                ' A transaction without a customer (CustomerId 0) keeps Customer Nothing.
+                If Val(dr("CustomerId").ToString) <> 0 Then _customer = customerLogic.Customer(dr)
                 customerLogic.Dispose()
                 Integer.TryParse(dr("OwnerTransactionId").ToString, _ownerTransactionId)
                 ' A nonzero owner id links this transaction to an earlier one, and the owner's
@@ -865,34 +866,34 @@ Public Class TransactionLogic
                                 End If
                             End If
                         Next
-                        ' trans payments
-                        Dim dtPayment As DataTable = SelectTransactionPayments(transactionId)
-                        If dtPayment IsNot Nothing Then
-                            If dtItems.Rows.Count > 0 Then
-                                Dim drPayment As Object
-                                Dim tranPayment As TransactionPayment
-                                Dim paymentType As TransactionPayment.PaymentTypeEnum
-                                For Each drPayment In dtPayment.Rows
-                                    ' Change-due rows are skipped, and the ChangeDue property
-                                    ' recomputes change from Total and the payments.
-                                    If drPayment("PaymentType").ToString.ToUpper <> "CHANGEDUE" Then
-                                        ' The payment type parse ignores case.
-                                        paymentType = [Enum].Parse(GetType(TransactionPayment.PaymentTypeEnum), drPayment("PaymentType").ToString, True)
-                                        tranPayment = New TransactionPayment(Decimal.Parse(drPayment("Amount").ToString), paymentType)
-                                        tranPayment.PaymentAuthCode = drPayment("PaymentAuthCode").ToString
-                                        ' A null processor transaction id becomes 0, which the
-                                        ' receipt treats as absent.
-                                        tranPayment.PaymentTransactionId = If(drPayment("PaymentTransactionId") IsNot DBNull.Value, Long.Parse(drPayment("PaymentTransactionId").ToString), 0)
-                                        tranPayment.PaymentNumber = If(drPayment("PaymentNumber") IsNot DBNull.Value, drPayment("PaymentNumber").ToString, Nothing)
-                                        ' Payments are keyed by their upper-cased type, so the
-                                        ' lookups for "CHECK" and "CREDIT" in ReceiptImage match.
-                                        ' Each type can appear only once per transaction, because
-                                        ' Add throws on a duplicate key.
-                                        _payments.Add(drPayment("PaymentType").ToString.ToUpper, tranPayment)
-                                    End If
-                                Next
+                    End If
+                End If
+                ' trans payments
+                Dim dtPayment As DataTable = SelectTransactionPayments(transactionId)
+                If dtPayment IsNot Nothing Then
+                    If dtPayment.Rows.Count > 0 Then
+                        Dim drPayment As Object
+                        Dim tranPayment As TransactionPayment
+                        Dim paymentType As TransactionPayment.PaymentTypeEnum
+                        For Each drPayment In dtPayment.Rows
+                            ' Change-due rows are skipped, and the ChangeDue property
+                            ' recomputes change from Total and the payments.
+                            If drPayment("PaymentType").ToString.ToUpper <> "CHANGEDUE" Then
+                                ' The payment type parse ignores case.
+                                paymentType = [Enum].Parse(GetType(TransactionPayment.PaymentTypeEnum), drPayment("PaymentType").ToString, True)
+                                tranPayment = New TransactionPayment(Decimal.Parse(drPayment("Amount").ToString), paymentType)
+                                tranPayment.PaymentAuthCode = drPayment("PaymentAuthCode").ToString
+                                ' A null processor transaction id becomes 0, which the
+                                ' receipt treats as absent.
+                                tranPayment.PaymentTransactionId = If(drPayment("PaymentTransactionId") IsNot DBNull.Value, Long.Parse(drPayment("PaymentTransactionId").ToString), 0)
+                                tranPayment.PaymentNumber = If(drPayment("PaymentNumber") IsNot DBNull.Value, drPayment("PaymentNumber").ToString, Nothing)
+                                ' Payments are keyed by their upper-cased type, so the
+                                ' lookups for "CHECK" and "CREDIT" in ReceiptImage match.
+                                ' Each type can appear only once per transaction, because
+                                ' Add throws on a duplicate key.
+                                _payments.Add(drPayment("PaymentType").ToString.ToUpper, tranPayment)
                             End If
-                        End If
+                        Next
                     End If
                 End If
             End If
@@ -1078,7 +1079,7 @@ Public Class TransactionLogic
 
     Public Function ReceiptImage(Optional ByVal ExcludeFooterCopyNote As Boolean = False, Optional ByVal MerchantCopy As Boolean = False, Optional ByVal IsGiftReceipt As Boolean = False, Optional ByVal IsWorkOrder As Boolean = False) As String
         Dim rcpt As New Receipt
-        If Options.Registered = Options.RegisteredTypeEnum.Evaluation Then
+        If Options.Registered = Options.RegisteredTypeEnum.Eval Then
             rcpt.AppendSeparator()
             rcpt.AppendLine("EVALUATION MODE", Receipt.HAlignEnum.Center)
             rcpt.AppendSeparator()
@@ -1236,7 +1237,7 @@ Public Class TransactionLogic
         If Options.ReceiptFooterNotes IsNot Nothing AndAlso Options.ReceiptFooterNotes.Length > 0 Then rcpt.AppendLine(Options.ReceiptFooterNotes, Receipt.HAlignEnum.Left)
 
         ' EVALUATION MODE
-        If Options.Registered = Options.RegisteredTypeEnum.Evaluation Then
+        If Options.Registered = Options.RegisteredTypeEnum.Eval Then
             rcpt.AppendSeparator()
             rcpt.AppendLine("EVALUATION MODE", Receipt.HAlignEnum.Center)
             rcpt.AppendSeparator()

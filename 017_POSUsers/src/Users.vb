@@ -104,7 +104,7 @@ Public Class Users
 
             txtFirstName.Text = Nothing
             txtLastName.Text = Nothing
-            txtPhone1.Text = Nothing
+            txtPhone1.Text = ""
             txtUserName.Text = Nothing
             txtPassword.Text = Nothing
             ' txtFirstName.Tag holds the mode: "Add", "Edit" or "" while browsing. -1 loads the
@@ -186,7 +186,7 @@ Public Class Users
                     btnDelete.Enabled = False
                     txtFirstName.Text = Nothing
                     txtLastName.Text = Nothing
-                    txtPhone1.Text = Nothing
+                    txtPhone1.Text = ""
                     txtUserName.Text = Nothing
                     txtPassword.Text = Nothing
 

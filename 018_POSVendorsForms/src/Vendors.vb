@@ -128,8 +128,8 @@ Public Class Vendors
 	Private Sub ClearDetails()
 		txtName.Text = Nothing
 		txtNumber.Text = Nothing
-		txtPhone1.Text = Nothing
-		txtPhone2.Text = Nothing
+		txtPhone1.Text = ""
+		txtPhone2.Text = ""
 		txtEmail.Text = Nothing
 		txtAddress1.Text = Nothing
 		txtAddress2.Text = Nothing

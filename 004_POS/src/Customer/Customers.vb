@@ -84,17 +84,17 @@ Public Class Customers
     Private Sub Form_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ' Fills the "[Title]" placeholder from the designer text, after any QuickAdd prefix.
-        Me.Text = Me.Text.Replace("[Title]", My.Application.Info.Title)
+        Me.Text = Me.Text.Replace("[Title]", Global.POS.My.Application.Info.Title)
 
         'set various GUI options based on our program options
-        GuiLogic.Methods.FormatToolStrip(Me.tsCustomers, Options.ShowToolbarImageAndText)
+        Methods.FormatToolStrip(Me.tsCustomers, Options.ShowToolbarImageAndText)
 
         ' Must be set before LoadCustomersToGrid, which reads pnlSC.Visible to decide on the store
         ' credit column.
         Me.pnlSC.Visible = Options.AcceptStore_Credit
 
         'general grid setup
-        GuiLogic.Methods.FormatDataGridView(Me.dgCustomers, False, True)
+        Methods.FormatDataGridView(Me.dgCustomers, False, True)
 
         Me.dgCustomers.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGoldenrodYellow
         Me.dgCustomers.ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.False
@@ -233,34 +233,34 @@ Public Class Customers
         ' Clear first so a refresh does not append a second set of columns.
         Me.dgCustomers.Columns.Clear()
         'customer number
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Customer #", "CustomerNumber", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Customer #", "CustomerNumber", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'customer name
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Name", "CustomerName", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Name", "CustomerName", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'company name
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Company", "CompanyName", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Company", "CompanyName", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'phone1
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Phone 1", "Phone1", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Phone 1", "Phone1", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'phone2
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Phone 2", "Phone2", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Phone 2", "Phone2", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'store credit balance
-        If Me.pnlSC.Visible Then Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("SC Bal.", "StoreCreditBalance", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, String.Format("N{0}", Options.DecimalPlaces), DataGridViewColumnSortMode.Automatic))
+        If Me.pnlSC.Visible Then Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("SC Bal.", "StoreCreditBalance", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, String.Format("N{0}", Options.DecimalPlaces), DataGridViewColumnSortMode.Automatic))
         'email
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Email", "Email", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Email", "Email", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
 
         'address 1
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Address 1", "Address1", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Address 1", "Address1", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'address 2
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Address 2", "Address2", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("Address 2", "Address2", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'city
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("City", "City", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("City", "City", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'state
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("State", "State", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("State", "State", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
         'postal code
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("PostalCode", "PostalCode", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("PostalCode", "PostalCode", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
 
         ' A trailing blank Fill column takes the leftover width so the data columns keep their
         ' AllCells widths.
-        Me.dgCustomers.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("", "", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
+        Me.dgCustomers.Columns.Add(Methods.CreateDataGridTextBoxColumn("", "", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
         Me.dgCustomers.DataSource = _customerLogic.SelectCustomer(0, Nothing)
 
         AddHandler Me.dgCustomers.DoubleClick, AddressOf DataGridView_DoubleClick

@@ -267,7 +267,7 @@ Namespace My
         ''' </summary>
         Private Function GetRegistration() As RegistrationEnum
             If POS.GlobalObjects.Data.OptionsLogic.AuthenticateRegistrationCode() Then
-                Options.Registered = Options.RegisteredTypeEnum.Registered
+                Options.Registered = Options.RegisteredTypeEnum.Yes
                 Return RegistrationEnum.Registered
             Else
                 Dim RegistrationForm As New Registration

@@ -497,7 +497,7 @@ Namespace Objects
             Catch ex As Exception
                 Throw ex
             Finally
-                If Not request Is Nothing Then request.GetRequestStream.Close()
+                reader.Close()
             End Try
 
         End Sub

@@ -435,7 +435,7 @@ Public Class CashDrawerRecon
                     ' yet and can be added here.
                     ods.Tables.Add(Me.dtData)
 
-                    Dim rl As New ReportLogic(ReportLogic.ReportTypeEnum.XOut, Nothing, Nothing, Nothing)
+                    Dim rl As New ReportLogic(ReportLogic.ReportTypeEnum.XOutReport, Nothing, Nothing, Nothing)
 
                     rl.Report.ReportDataSet = ods
 

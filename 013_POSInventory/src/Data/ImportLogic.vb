@@ -146,7 +146,8 @@ Namespace Data
 
                 ' Excludes every row that has any RowError: all copies of a duplicated SKU, SKUs
                 ' that already exist, and unknown tax groups.
-                Dim dvData As DataView = dt.AsEnumerable.Where(Function(dr) Not dr.HasErrors).AsDataView
+                ' A list of the rows' views (Mono has no AsDataView).
+                Dim dvData As List(Of DataRowView) = New DataView(dt).Cast(Of DataRowView)().Where(Function(drv) Not drv.Row.HasErrors).ToList()
 
                 frmProgress.ProgressBar.Value = 0
                 frmProgress.ProgressBar.Maximum = dvData.Count
@@ -180,6 +181,11 @@ Namespace Data
                                                             If(drv.Item("AskSellBelowCost") Is DBNull.Value, False, CBool(drv.Item("AskSellBelowCost").ToString)), _
                                                             Integer.Parse(drv.Item("SalesTaxId").ToString), _
                                                             itemTypeId, False)
+                    ' A refused insert (0) is logged as an issue and gets no attributes or prices.
+                    If intItemId = 0 Then
+                        drv.Row.RowError = "Item could not be added."
+                        Continue For
+                    End If
 
                     For Each mapCol In listMappedColumns
                         If mapCol.StartsWith("Attribute_") Then
@@ -377,8 +383,8 @@ Namespace Data
                 End Using
 
                 If Not frmProgress.Cancel Then
-                    ' Rows with no tax description get -1, the default tax.
-                    dt.DefaultView.RowFilter = "SalesTaxDescr IS NULL"
+                    ' Rows with no tax description (NULL, or blank from a text file) get -1, the default tax.
+                    dt.DefaultView.RowFilter = "IsNull(SalesTaxDescr, '') = ''"
 
                     frmProgress.ProgressBar.Value = 0
                     frmProgress.ProgressBar.Maximum = dt.DefaultView.Count
@@ -407,7 +413,7 @@ Namespace Data
 
                     ' These rows name a tax group that is neither reserved nor in the database.
                     ' They are marked as errors but keep the SalesTaxId they already have.
-                    dt.DefaultView.RowFilter = String.Format("SalesTaxDescr IS NOT NULL AND SalesTaxDescr Not In ({0})", sb.ToString)
+                    dt.DefaultView.RowFilter = String.Format("IsNull(SalesTaxDescr, '') <> '' AND SalesTaxDescr Not In ({0})", sb.ToString)
 
                     frmProgress.ProgressBar.Value = 0
                     frmProgress.ProgressBar.Maximum = dt.DefaultView.Count
@@ -518,7 +524,7 @@ Namespace Data
 
             Dim objExporter As New Exporter
 
-            Using _swOut As New System.IO.StreamWriter(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\POS_ImportWizard_Loaded.csv")
+            Using _swOut As New System.IO.StreamWriter(IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "POS_ImportWizard_Loaded.csv"))
                 _swOut.Write(objExporter.CsvFromDatatable(dvData.ToTable))
             End Using
 
@@ -532,7 +538,7 @@ Namespace Data
 
             Dim objExporter As New Exporter
 
-            Using _swOut As New System.IO.StreamWriter(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\POS_ImportWizard_Issues.csv")
+            Using _swOut As New System.IO.StreamWriter(IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "POS_ImportWizard_Issues.csv"))
                 _swOut.Write(objExporter.CsvFromDatatable(dvData.ToTable))
             End Using
 

@@ -331,7 +331,9 @@ Public Class ReceivingLogic
 
     Function DeleteItem(ByVal drItem As DataRow) As Boolean
         Try
-            _dtReceiving.Rows.Remove(drItem)
+            ' Delete, not Remove: a saved line stays in the table as Deleted so SaveReceivingItems
+            ' sends ReceivedItem_DEL for it; an unsaved line is dropped at once.
+            drItem.Delete()
             Return True
         Catch ex As Exception
             Return False

@@ -77,7 +77,7 @@ Public Class UserLogic
                 Dim overrideAuthorized As Boolean = True
                 If Not userPermissionTable Is Nothing AndAlso userPermissionTable.Rows.Count > 0 Then
                     For Each permissionKey As String In PermissionKeys
-                        Dim permissionGranted As Boolean
+                        Dim permissionGranted As Boolean = False
                         For Each row As DataRow In userPermissionTable.Rows
                             If row("PermissionShortDescr").ToString() = permissionKey Then
                                 permissionGranted = CBool(row("PermissionGranted").ToString())

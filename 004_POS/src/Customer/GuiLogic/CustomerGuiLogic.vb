@@ -127,7 +127,7 @@ Namespace Customer.GuiLogic
             ' A user without the CUST permission needs manager authorization. Without it the
             ' function ends early and returns Nothing.
             If Not Options.UserPermissionGranted("CUST") Then
-                If Not CashFootprintPOS.IsManagerAuthorizationGranted("LOGIN", "CUST") Then
+                If Not CashFootprintPOS.IsManagerAuthorizationGranted({"LOGIN", "CUST"}) Then
                     Exit Function
                 End If
             End If
