@@ -130,6 +130,9 @@ Partial Public Class CashFootprintPOS
 
         AddMouseDownHook(Me)
         POS.GlobalObjects.GuiLogic.Methods.FormatToolStrip(tsMain, Options.ShowToolbarImageAndText)
+        ' Formatted before the columns are added: Mono's grid fails to size a new column while
+        ' the empty new-row is still there.
+        POS.GlobalObjects.GuiLogic.Methods.FormatDataGridView(dgSaleItems, True, True)
         ' Add dgSaleItems columns
         With dgSaleItems.Columns
             .Add(POS.GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Item #", "SKU", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.NotSortable))
@@ -139,7 +142,6 @@ Partial Public Class CashFootprintPOS
             .Add(POS.GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Ext. Price", "ExtSalesPrice", DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, 0, DataGridViewAutoSizeColumnMode.AllCells, "N" & POS.GlobalObjects.Options.DecimalPlaces, DataGridViewColumnSortMode.NotSortable))
             .Add(POS.GlobalObjects.GuiLogic.Methods.CreateDataGridTextBoxColumn("Tax", "ItemTaxable", DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.NotSortable))
         End With
-        POS.GlobalObjects.GuiLogic.Methods.FormatDataGridView(dgSaleItems, True, True)
         ' datasource must be set last.  Or column headings are foobar.
         dgSaleItems.DataSource = Nothing
 

@@ -57,7 +57,7 @@ Partial Public Class OptionsForm
 
         ' The selected item's Value must parse as a DriverTypeEnum member, otherwise Enum.Parse
         ' throws.
-        printer.PrinterDriver = CType([Enum].Parse(GetType(ReceiptPrinter.DriverTypeEnum), DirectCast(Me.cboPrinterDriver.SelectedItem, CalteTia.Business.Hardware.ComboBoxItem).Value), ReceiptPrinter.DriverTypeEnum)
+        printer.PrinterDriver = CType([Enum].Parse(GetType(ReceiptPrinter.DriverTypeEnum), DirectCast(Me.cboPrinterDriver.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value), ReceiptPrinter.DriverTypeEnum)
         ' The barcode is only set when the barcode option is checked, so the test print reflects
         ' that setting.
         printer.BarcodeText = If(chkShowBarcode.Checked, "23456", Nothing)
@@ -67,7 +67,7 @@ Partial Public Class OptionsForm
         printer.AllowOpenDrawer = chkOpenDrawer.Checked
 
         ' drawer
-        printer.DrawerPulse = CType([Enum].Parse(GetType(ReceiptPrinter.DrawerPulseEnum), DirectCast(cboDrawerPulse.SelectedItem, CalteTia.Business.Hardware.ComboBoxItem).Value), ReceiptPrinter.DrawerPulseEnum)
+        printer.DrawerPulse = CType([Enum].Parse(GetType(ReceiptPrinter.DrawerPulseEnum), DirectCast(cboDrawerPulse.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value), ReceiptPrinter.DrawerPulseEnum)
 
         ' set the receipt
         printer.ReceiptImage = newReceipt.Receipt
@@ -124,7 +124,7 @@ Partial Public Class OptionsForm
         ' in this handler catches it.
         pole = New PoleDisplay(cboPolePort.SelectedItem.ToString, Integer.Parse(txtPoleBaudRate.Text), _
                                            cboPoleParity.SelectedItem.ToString, Integer.Parse(txtPoleDataBits.Text), cboPoleStopBits.SelectedItem.ToString)
-        pole.CommandSet = pole.SetCommandSet(CType(cboPoleCommandSet.SelectedItem, CalteTia.Business.Hardware.ComboBoxItem).Value)
+        pole.CommandSet = pole.SetCommandSet(CType(cboPoleCommandSet.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value)
         pole.MaxLineCharacters = Integer.Parse(txtPoleMaxLineCharacters.Text)
         ' Both sample lines are exactly 20 characters; the price is left-padded so it appears
         ' right-aligned.

@@ -71,19 +71,19 @@ Partial Public Class OptionsForm
             Options.PrinterOPOSDeviceName = txtDeviceName.Text
             ' This needs a selected item, which the "None" fallback at load provides.
             Options.PrinterDeviceName = cboPrinters.SelectedItem.ToString
-            Options.PrinterDriver = CType(cboPrinterDriver.SelectedItem, Business.Hardware.ComboBoxItem).Value
+            Options.PrinterDriver = CType(cboPrinterDriver.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value
             Options.PrinterReceiptCut = chkCutReceipt.Checked
             Options.PrinterReceiptBoldTotal = chkBoldTotalLine.Checked
             Options.PrinterReceiptBarcode = chkShowBarcode.Checked
             Options.PrinterReceiptBarcodeShowText = chkShowBarcodeText.Checked
             Options.PrinterDrawerOpen = chkOpenDrawer.Checked
-            Options.PrinterDrawerPulse = CType(cboDrawerPulse.SelectedItem, Business.Hardware.ComboBoxItem).Value
+            Options.PrinterDrawerPulse = CType(cboDrawerPulse.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value
             Options.PolePortName = cboPolePort.SelectedItem.ToString
             Options.PoleBaudRate = Integer.Parse(txtPoleBaudRate.Text)
             Options.PoleParity = cboPoleParity.SelectedItem.ToString
             Options.PoleDataBits = Integer.Parse(txtPoleDataBits.Text)
             Options.PoleStopBits = cboPoleStopBits.SelectedItem.ToString
-            Options.PoleCommandSet = CType(cboPoleCommandSet.SelectedItem, Business.Hardware.ComboBoxItem).Value
+            Options.PoleCommandSet = CType(cboPoleCommandSet.SelectedItem, GlobalObjects.GuiLogic.ComboBoxItem).Value
             Options.PoleMaxLineCharacters = Integer.Parse(txtPoleMaxLineCharacters.Text)
             Options.PoleReadyMessageLine1 = txtPoleReadyMessageLine1.Text
             Options.PoleReadyMessageLine2 = txtPoleReadyMessageLine2.Text

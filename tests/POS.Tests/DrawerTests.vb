@@ -8,24 +8,20 @@ Imports POS.Transaction.Data
 Imports POS.Transaction.Objects
 
 ' 010: a drawer opened with its starting cash, adjusted, counted against the sales and closed, through
-' DrawerLogic and the drawer forms as 004 drives them, on the SQL Server stand-in. The X-out goes to the
-' Crystal stand-in (CRYSTAL_PRINT_FILE) or the receipt printer stand-in (POS_DEVICE_LOG).
+' DrawerLogic and the drawer forms as 004 drives them, on the SQL Server stand-in. The X-out is printed on
+' the receipt printer stand-ins, which record it to POS_DEVICE_LOG.
 <Collection("Database")>
 Public Class DrawerTests
     Implements IDisposable
 
-    Private ReadOnly _reportFile As String = Path.Combine(Path.GetTempPath(), "pos_xout_" & Guid.NewGuid().ToString("N") & ".txt")
     Private ReadOnly _deviceLog As String = Path.Combine(Path.GetTempPath(), "pos_xout_devices_" & Guid.NewGuid().ToString("N") & ".log")
 
     Public Sub New()
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_FILE", _reportFile)
         Environment.SetEnvironmentVariable("POS_DEVICE_LOG", _deviceLog)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("CRYSTAL_PRINT_FILE", Nothing)
         Environment.SetEnvironmentVariable("POS_DEVICE_LOG", Nothing)
-        If File.Exists(_reportFile) Then File.Delete(_reportFile)
         If File.Exists(_deviceLog) Then File.Delete(_deviceLog)
     End Sub
 
@@ -122,7 +118,7 @@ Public Class DrawerTests
     End Sub
 
     ' Sales paid by cash (with change), check and credit plus the adjustments give the expected amount per
-    ' tender; the counted drawer is closed with them and the X-out goes to the report printer.
+    ' tender; the counted drawer is closed with them and the X-out printed on the receipt printer.
     <Fact>
     Public Sub CashDrawerRecon_CountMatchingTheSales_ClosesTheDrawerAndPrintsTheXOut()
         NewStore("drwclose")
@@ -136,7 +132,11 @@ Public Class DrawerTests
         logic.InsertDrawerAdjustment(id, "Cash Check", 30D)
         logic.InsertDrawerAdjustment(id, "No Sale", 0D)
         Options.ReportPrintXoutReport = Options.PrintOptions.Print
-        Options.ReportPrintTo = Options.PrintTo.Report_Printer
+        Options.ReportPrintTo = Options.PrintTo.Receipt_Printer
+        Options.PrinterDriver = "POSX_or_EPSON_Windows_Driver"
+        Options.PrinterDeviceName = "TM-T88"
+        Options.PrinterDrawerPulse = "B_100ms"
+        Options.PrinterDrawerOpen = True
 
         ' 100.00 starting + 10.75 cash expected; 34.30 in checks; credit is prefilled.
         Dim said As List(Of String) = CountAndClose(
@@ -158,9 +158,10 @@ Public Class DrawerTests
         Assert.Equal({1D, 50D, 1D, 20D, 1D, 30D, 1D}, {CDec(row("AddCashCount")), CDec(row("AddCashAmount")), CDec(row("RemoveCashCount")),
                      CDec(row("RemoveCashAmount")), CDec(row("CashedChecksCount")), CDec(row("CashedChecksAmount")), CDec(row("NoSalesCount"))})
 
-        Dim printed As String = File.ReadAllText(_reportFile)
-        Assert.Contains("Close Terminal (X-Out) Report", printed)
-        Assert.Matches("10\.75\s+34\.30\s+6\.45", printed)
+        Dim printed As String() = File.ReadAllLines(_deviceLog)
+        Assert.Contains("Printer TM-T88: TEXT Terminal:  Front", printed)
+        Assert.Contains("Printer TM-T88: TEXT          Actual:          10.75", printed)
+        Assert.DoesNotContain(printed, Function(l) l.Contains("DRAWER"))
     End Sub
 
     ' Add Cash raises the expected cash, Remove Cash lowers it, Cash Check moves it to the checks, No Sale
@@ -179,7 +180,7 @@ Public Class DrawerTests
         Assert.Equal({cash, check}, {CDec(Closed()("CashActual")), CDec(Closed()("CheckActual"))})
     End Sub
 
-    ' A short count shows over/short per tender on the X-out printed at the receipt printer, drawer shut.
+    ' A short count shows over/short per tender on the X-out, the drawer staying shut.
     <Fact>
     Public Sub CashDrawerRecon_ShortCount_PrintsOverShortPerTenderOnTheReceiptPrinter()
         NewStore("drwshort")

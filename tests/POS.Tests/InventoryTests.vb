@@ -8,7 +8,7 @@ Imports POS.Inventory.Data
 <Collection("Database")>
 Public Class InventoryTests
 
-    Private _red, _blue As Integer
+    Private _red As Integer
     Private _vendorId As Integer
 
     ' A fresh store: business 1, user 1, a Color group with Red and Blue, and one vendor.
@@ -23,7 +23,7 @@ Public Class InventoryTests
         Dim attributes As New POS.Attributes.Data.AttributeLogic
         Dim color As Integer = attributes.InsertAttribute(0, "Color", False)
         _red = attributes.InsertAttribute(color, "Red", False)
-        _blue = attributes.InsertAttribute(color, "Blue", False)
+        attributes.InsertAttribute(color, "Blue", False)
         Using vendors As New POS.Vendors.Data.VendorLogic
             _vendorId = vendors.InsertVendor("Acme", "", "", "", "", "", "", "", "", "")
         End Using
@@ -87,6 +87,20 @@ Public Class InventoryTests
         Assert.Equal({10D, 4.5D}, {CDec(level("Quantity")), CDec(level("Price"))})
         Dim attr As DataRow = New ItemAttributeLogic().SelectItemAttribute_ActiveByItemId(itemId).Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"Red", "Color"}, {attr("AttributeDescr").ToString(), attr("AttributeDescrGroup").ToString()})
+    End Sub
+
+    ' Price levels come back by trigger quantity, so at the register the highest one reached applies.
+    <Fact>
+    Public Sub ItemPrice_TheHighestPriceLevelReachedSetsTheSalePrice()
+        NewStore("inv_level")
+        Dim itemId As Integer = NewItem("CUP1", price:=10D)
+        Dim levels As DataTable = New ItemPriceLogic().SelectItemPrice(0)
+        Call New ItemPriceLogic().InsertItemPrice(itemId, CInt(levels.Rows(0)("PriceLevelId")), 8D, 10D, "", "")
+        Call New ItemPriceLogic().InsertItemPrice(itemId, CInt(levels.Rows(1)("PriceLevelId")), 9D, 5D, "", "")
+        Dim tran As New POS.Transaction.Data.TransactionLogic
+        Dim prices As Decimal() = {3D, 7D, 12D}.Select(Function(q) tran.CalculatePriceLevelDiscount(
+            New POS.Transaction.Objects.TransactionItem With {.ItemId = itemId, .Quantity = q, .OriginalSalesPrice = 10D, .ActualSalesPrice = 10D})).ToArray()
+        Assert.Equal({10D, 9D, 8D}, prices)
     End Sub
 
     <Fact>
