@@ -98,7 +98,8 @@ Partial Public Class CashFootprintPOS
             ' Passing a Type as the target only works when that property is Shared.
             Dim Visible As Boolean = CBool(GetType(Options).GetProperty(String.Format("Accept{0}", pmt.ToString)).GetValue(GetType(Options), Nothing).ToString)
             btn.Visible = Visible
-            If Visible Then
+            ' Cash keeps its own slot; Credit and the other tenders are laid out below.
+            If Visible AndAlso pmt <> Transaction.Objects.TransactionPayment.PaymentTypeEnum.Cash Then
                 ' Only the first visible tender takes the credit button's slot, and only when
                 ' credit itself is switched off. This keeps two buttons from sharing that slot.
                 If Not FirstButtonFound Then
@@ -133,6 +134,8 @@ Partial Public Class CashFootprintPOS
         ' keeps whatever size it had before.
         If idx > 0 Then
             ' if we have at least 1, configure the panel
+            ' Shown again in case an earlier layout with no panel tenders hid it.
+            btnOtherTenderTypes.Visible = True
             If idx <= 3 Then
                 ' one column 
                 pnlOtherTenderTypes.Height = btnOtherTenderTypes.Height * idx + 6 * idx + 2

@@ -43,6 +43,9 @@ Public Class CustomerSearch
     Private Sub CustomerSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         SetTextBoxEventHandlers(Me)
 
+        ' Formatted before the columns are added: Mono's grid fails to size a new column while
+        ' the empty new-row is still there.
+        FormatDataGridView(Me.dgResults.DataGridViewEx)
         With Me.dgResults.DataGridViewEx.Columns
             .Clear()
 
@@ -65,7 +68,6 @@ Public Class CustomerSearch
             ' This blank column fills the leftover width so the data columns keep their sizes.
             .Add(CreateDataGridTextBoxColumn("", "", , , , DataGridViewAutoSizeColumnMode.Fill))
         End With
-        FormatDataGridView(Me.dgResults.DataGridViewEx)
 
         '---- Add handlers for rows
         AddHandler dgResults.DataGridViewEx.CellDoubleClick, AddressOf DataGridView_CellDoubleClick

@@ -29,6 +29,9 @@ Public Class OpenTransaction
 
         'Datagrid
         With PagedDataGridView1
+            ' Formatted before the columns are added: Mono's grid fails to size a new column while
+            ' the empty new-row is still there.
+            FormatDataGridView(.DataGridViewEx, False, True)
             ' The second argument of each column must match a column name in the search results.
             .DataGridViewEx.Columns.Add(CreateDataGridTextBoxColumn("Date", "DateEntered", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
             .DataGridViewEx.Columns.Add(CreateDataGridTextBoxColumn("Transaction #", "TransactionNumber", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
@@ -36,7 +39,6 @@ Public Class OpenTransaction
             ' With two decimal places the format is "N2", so 1234.5 shows as 1,234.50.
             .DataGridViewEx.Columns.Add(CreateDataGridTextBoxColumn("Total", "Total", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, String.Format("N{0}", Options.DecimalPlaces), DataGridViewColumnSortMode.Automatic))
 
-            FormatDataGridView(.DataGridViewEx, False, True)
         End With
 
         AddHandler PagedDataGridView1.DataGridViewEx.SelectionChanged, AddressOf DataGridView_SelectionChanged

@@ -52,7 +52,8 @@ Partial Public Class OptionsForm
 
         ' start in the test printer
         printer = New ReceiptPrinter()
-        printer.OPOSDeviceName = Options.PrinterOPOSDeviceName
+        ' The test prints to the device name being edited, like the other settings read here.
+        printer.OPOSDeviceName = txtDeviceName.Text
         printer.DeviceName = cboPrinters.SelectedItem.ToString
 
         ' The selected item's Value must parse as a DriverTypeEnum member, otherwise Enum.Parse

@@ -162,8 +162,9 @@ Partial Public Class OptionsForm
         txtCity.Text = Options.City
         txtState.Text = Options.State
         txtPostalCode.Text = Options.PostalCode
-        txtPhone1.Text = Options.Phone1
-        txtPhone2.Text = Options.Phone2
+        ' Mono's MaskedTextBox throws on Nothing, so a phone not set loads as an empty string.
+        txtPhone1.Text = If(Options.Phone1, "")
+        txtPhone2.Text = If(Options.Phone2, "")
         txtEmail.Text = Options.Email
         '
         SalesTax.GuiLogic.SalesTaxGuiLogic.LoadSalesTaxGroups(cboSatesTax, False)
@@ -293,10 +294,10 @@ Partial Public Class OptionsForm
 
     Private Sub btnSalesTax_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSalesTax.Click
         Dim frmSalesTax As New SalesTax.SalesTax
-        If frmSalesTax.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' The groups are reloaded only when the sales tax dialog returns OK.
-            SalesTax.GuiLogic.SalesTaxGuiLogic.LoadSalesTaxGroups(cboSatesTax, False)
-        End If
+        ' The sales tax dialog sets no DialogResult (it closes as Cancel), so the groups are
+        ' reloaded after every visit to show what was added there.
+        frmSalesTax.ShowDialog()
+        SalesTax.GuiLogic.SalesTaxGuiLogic.LoadSalesTaxGroups(cboSatesTax, False)
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         frmSalesTax.Dispose()
     End Sub

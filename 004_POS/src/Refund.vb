@@ -226,7 +226,8 @@ Public Class Refund
                 btn.Visible = value
 
                 'If we are handling checks and credit accepted then roll payment button around
-                If value Then
+                ' Cash keeps its own slot; Credit and the other tenders are laid out below.
+                If value AndAlso paymentType <> TransactionPayment.PaymentTypeEnum.Cash Then
                     'show payment under 'Credit' button?
                     If Not creditPaymentMoved Then
                         If Not Options.AcceptCredit Then MovePaymentButton(btn, btnTenderCredit.Location, Me)

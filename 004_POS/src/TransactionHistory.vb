@@ -24,6 +24,9 @@ Public Class TransactionHistory
         txtCustSearch.SearchTextBox.BorderStyle = BorderStyle.Fixed3D
 
         With PagedDataGridView1
+            ' Formatted before the columns are added: Mono's grid fails to size a new column while
+            ' the empty new-row is still there.
+            GuiLogic.Methods.FormatDataGridView(.DataGridViewEx, False, True)
             .DataGridViewEx.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Status", "Status", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
             .DataGridViewEx.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Type", "TypeDescr", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, "", DataGridViewColumnSortMode.Automatic))
             .DataGridViewEx.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Date", "DateEntered", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.Fill, "", DataGridViewColumnSortMode.Automatic))
@@ -34,7 +37,6 @@ Public Class TransactionHistory
             ' Totals use the configured decimal places; with 2, a total of 1234.5 shows as
             ' 1,234.50.
             .DataGridViewEx.Columns.Add(GuiLogic.Methods.CreateDataGridTextBoxColumn("Total", "Total", DataGridViewContentAlignment.TopLeft, DataGridViewContentAlignment.MiddleLeft, 0, DataGridViewAutoSizeColumnMode.AllCells, String.Format("N{0}", Options.DecimalPlaces), DataGridViewColumnSortMode.Automatic))
-            GuiLogic.Methods.FormatDataGridView(.DataGridViewEx, False, True)
         End With
 
         ' Attached here because the inner grid belongs to PagedDataGridView and has no WithEvents
@@ -125,8 +127,7 @@ Public Class TransactionHistory
 
     ''' <summary>
     ''' Ignored while a search runs, so rebinding the grid does not toggle the buttons mid-load.
-    ''' When the selection empties, only reprint is disabled and refund and void keep their last
-    ''' state.
+    ''' When the selection empties, reprint, refund and void are all disabled.
     ''' </summary>
     Private Sub DataGridView_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not BackgroundWorker1.IsBusy Then
@@ -148,6 +149,8 @@ Public Class TransactionHistory
                 End If
             Else
                 btnReprint.Enabled = False
+                btnRefund.Enabled = False
+                btnVoid.Enabled = False
             End If
         End If
     End Sub

@@ -206,23 +206,26 @@ Public Class CardProcessingTests
     End Function
 End Class
 
-' Starts the Alpha direct post stand-in (stubs/AlphaCardGateway, built with POS.sln or here) on 127.0.0.1:14332
-' unless one is already listening there, and stops it afterwards if it started it.
+' Starts an Alpha direct post stand-in of its own (stubs/AlphaCardGateway, built with POS.sln or here) on a
+' free port of 127.0.0.1, so no other run shares its approvals and log, and stops it afterwards.
 Public Class AlphaGatewayFixture
     Implements IDisposable
 
-    Friend Const Url As String = "http://127.0.0.1:14332/api/transact.php"
+    Private Shared _port As Integer
     Private ReadOnly _process As Process
 
     Public Sub New()
-        If Listening() Then Return
+        Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        _port = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
         Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not File.Exists(Path.Combine(dir.FullName, "POS.sln"))
             dir = dir.Parent
         End While
         Dim dll As String = Path.Combine(dir.FullName, "stubs", "AlphaCardGateway", "bin", "Debug", "net10.0", "AlphaCardGateway.dll")
         If Not File.Exists(dll) Then Process.Start("dotnet", "build """ & Path.Combine(dir.FullName, "stubs", "AlphaCardGateway", "AlphaCardGateway.csproj") & """").WaitForExit()
-        _process = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ 14332") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        _process = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ " & _port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim until As DateTime = DateTime.Now.AddSeconds(30)
         While Not Listening()
             If DateTime.Now > until OrElse _process.HasExited Then Throw New Exception("The Alpha gateway stand-in did not start: " & dll)
@@ -232,7 +235,7 @@ Public Class AlphaGatewayFixture
 
     Private Shared Function Listening() As Boolean
         Try
-            Using c As New Sockets.TcpClient("127.0.0.1", 14332)
+            Using c As New Sockets.TcpClient("127.0.0.1", _port)
                 Return True
             End Using
         Catch ex As Sockets.SocketException
@@ -240,15 +243,21 @@ Public Class AlphaGatewayFixture
         End Try
     End Function
 
+    Friend Shared ReadOnly Property Url As String
+        Get
+            Return "http://127.0.0.1:" & _port & "/api/transact.php"
+        End Get
+    End Property
+
     Friend Shared Sub ApproveNext()
         Using wc As New WebClient()
-            wc.UploadString("http://127.0.0.1:14332/control/approve-next", "")
+            wc.UploadString("http://127.0.0.1:" & _port & "/control/approve-next", "")
         End Using
     End Sub
 
     Friend Shared Function Log() As String
         Using wc As New WebClient()
-            Return wc.DownloadString("http://127.0.0.1:14332/control/log")
+            Return wc.DownloadString("http://127.0.0.1:" & _port & "/control/log")
         End Using
     End Function
 

@@ -275,8 +275,9 @@ Public Class Customers
         ' Setting "0" rather than blank keeps Decimal.Parse in UpdateDataGridRow from getting an
         ' empty string.
         Me.txtStoreCreditBalance.Text = 0
-        Me.txtPhone1.Text = Nothing
-        Me.txtPhone2.Text = Nothing
+        ' Mono's MaskedTextBox throws on Nothing, so the phones are cleared with an empty string.
+        Me.txtPhone1.Text = ""
+        Me.txtPhone2.Text = ""
         Me.txtEmail.Text = Nothing
         Me.txtNotes.Text = Nothing
         Me.txtAddress1.Text = Nothing

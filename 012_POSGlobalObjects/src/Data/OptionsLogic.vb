@@ -276,7 +276,9 @@ Public Class OptionsLogic
             End Try
         Finally
             If Directory.Exists("C:\CalteTia_Temp") Then
-                Directory.Delete("C:\CalteTia_Temp", True)
+                ' Under Mono with MONO_IOMAP this name is found but can't be deleted (the mapping differs),
+                ' which must not end the options dialog after the message above.
+                Try : Directory.Delete("C:\CalteTia_Temp", True) : Catch ex As IOException : End Try
             End If
         End Try
     End Function
@@ -304,7 +306,9 @@ Public Class OptionsLogic
             End Try
         Finally
             If Directory.Exists("C:\CalteTia_Temp") Then
-                Directory.Delete("C:\CalteTia_Temp", True)
+                ' Under Mono with MONO_IOMAP this name is found but can't be deleted (the mapping differs),
+                ' which must not end the options dialog after the message above.
+                Try : Directory.Delete("C:\CalteTia_Temp", True) : Catch ex As IOException : End Try
             End If
         End Try
     End Function
