@@ -34,4 +34,12 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 
 cd "$root/004_POS/src/bin/Debug/net48"
+# Without a window manager the main window can't be resized or maximized, so a first start gets a
+# window size in the program's own settings file (the connection is still asked for).
+if [ ! -f Options.xml ]; then
+  printf '%s\n' '<?xml version="1.0"?>' \
+    '<SavedOptions xmlns:xsd="http://www.w3.org/2001/XMLSchema" xmlns:xsi="http://www.w3.org/2001/XMLSchema-instance">' \
+    '  <WindowState>Normal</WindowState><WindowSize><Width>1200</Width><Height>900</Height></WindowSize>' \
+    '</SavedOptions>' > Options.xml
+fi
 MONO_IOMAP=all mono POS.exe "$@"
