@@ -866,34 +866,34 @@ Public Class TransactionLogic
                                 End If
                             End If
                         Next
-                    End If
-                End If
-                ' trans payments
-                Dim dtPayment As DataTable = SelectTransactionPayments(transactionId)
-                If dtPayment IsNot Nothing Then
-                    If dtPayment.Rows.Count > 0 Then
-                        Dim drPayment As Object
-                        Dim tranPayment As TransactionPayment
-                        Dim paymentType As TransactionPayment.PaymentTypeEnum
-                        For Each drPayment In dtPayment.Rows
-                            ' Change-due rows are skipped, and the ChangeDue property
-                            ' recomputes change from Total and the payments.
-                            If drPayment("PaymentType").ToString.ToUpper <> "CHANGEDUE" Then
-                                ' The payment type parse ignores case.
-                                paymentType = [Enum].Parse(GetType(TransactionPayment.PaymentTypeEnum), drPayment("PaymentType").ToString, True)
-                                tranPayment = New TransactionPayment(Decimal.Parse(drPayment("Amount").ToString), paymentType)
-                                tranPayment.PaymentAuthCode = drPayment("PaymentAuthCode").ToString
-                                ' A null processor transaction id becomes 0, which the
-                                ' receipt treats as absent.
-                                tranPayment.PaymentTransactionId = If(drPayment("PaymentTransactionId") IsNot DBNull.Value, Long.Parse(drPayment("PaymentTransactionId").ToString), 0)
-                                tranPayment.PaymentNumber = If(drPayment("PaymentNumber") IsNot DBNull.Value, drPayment("PaymentNumber").ToString, Nothing)
-                                ' Payments are keyed by their upper-cased type, so the
-                                ' lookups for "CHECK" and "CREDIT" in ReceiptImage match.
-                                ' Each type can appear only once per transaction, because
-                                ' Add throws on a duplicate key.
-                                _payments.Add(drPayment("PaymentType").ToString.ToUpper, tranPayment)
+                        ' trans payments
+                        Dim dtPayment As DataTable = SelectTransactionPayments(transactionId)
+                        If dtPayment IsNot Nothing Then
+                            If dtPayment.Rows.Count > 0 Then
+                                Dim drPayment As Object
+                                Dim tranPayment As TransactionPayment
+                                Dim paymentType As TransactionPayment.PaymentTypeEnum
+                                For Each drPayment In dtPayment.Rows
+                                    ' Change-due rows are skipped, and the ChangeDue property
+                                    ' recomputes change from Total and the payments.
+                                    If drPayment("PaymentType").ToString.ToUpper <> "CHANGEDUE" Then
+                                        ' The payment type parse ignores case.
+                                        paymentType = [Enum].Parse(GetType(TransactionPayment.PaymentTypeEnum), drPayment("PaymentType").ToString, True)
+                                        tranPayment = New TransactionPayment(Decimal.Parse(drPayment("Amount").ToString), paymentType)
+                                        tranPayment.PaymentAuthCode = drPayment("PaymentAuthCode").ToString
+                                        ' A null processor transaction id becomes 0, which the
+                                        ' receipt treats as absent.
+                                        tranPayment.PaymentTransactionId = If(drPayment("PaymentTransactionId") IsNot DBNull.Value, Long.Parse(drPayment("PaymentTransactionId").ToString), 0)
+                                        tranPayment.PaymentNumber = If(drPayment("PaymentNumber") IsNot DBNull.Value, drPayment("PaymentNumber").ToString, Nothing)
+                                        ' Payments are keyed by their upper-cased type, so the
+                                        ' lookups for "CHECK" and "CREDIT" in ReceiptImage match.
+                                        ' Each type can appear only once per transaction, because
+                                        ' Add throws on a duplicate key.
+                                        _payments.Add(drPayment("PaymentType").ToString.ToUpper, tranPayment)
+                                    End If
+                                Next
                             End If
-                        Next
+                        End If
                     End If
                 End If
             End If
